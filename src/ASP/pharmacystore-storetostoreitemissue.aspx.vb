@@ -761,9 +761,9 @@ Partial Public Class pharmacystore_storetostoreitemissue_aspx
 
         CType(ctrl,System.Web.UI.IAttributeAccessor).SetAttribute("class", "divremarks")
 
-        ' The style repeats display and width. In CSS the last declaration wins, so the box
-        ' renders 500px wide, not 312px.
-        CType(ctrl,System.Web.UI.IAttributeAccessor).SetAttribute("style", "height: 112px; display: none; line-height: 28px; width: 312px; display: none; border-style: ridge; background-color: White; width: 500px; overflow: hidden;")
+        ' Each property is declared once (a repeated one throws in Mono's style parser); the box
+        ' renders 500px wide, as the last of the repeated declarations made it.
+        CType(ctrl,System.Web.UI.IAttributeAccessor).SetAttribute("style", "height: 112px; line-height: 28px; display: none; border-style: ridge; background-color: White; width: 500px; overflow: hidden;")
 
         Dim __ctrl As System.Web.UI.Control
 

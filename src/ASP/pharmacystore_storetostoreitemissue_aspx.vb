@@ -7,6 +7,7 @@ Namespace ASP
 
     Partial Public Class pharmacystore_storetostoreitemissue_aspx
         Inherits Global.PharmacyStore_StoreToStoreItemIssue
+        Implements System.Web.SessionState.IRequiresSessionState
 
         ''' <summary>
         ''' Shared across every request in the application domain. The first page instance loads the
