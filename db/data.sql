@@ -62,3 +62,12 @@ INSERT INTO store_req_detail VALUES
 INSERT INTO monthly_process VALUES
  ('ST01', 'S', '2026-11-01'),
  ('ST02', 'S', '2026-11-01');
+
+-- One saved direct issue, marked: 5 capsules of AMX2605 from ST01 (stock above is after it) to ST03.
+INSERT INTO stock VALUES
+ ('ST03', 'IT002', 'GRN', 'G0001', '2', '2026-06-10', 'AMX2605', '2027-11-30', 5, 4.50, 6.00, 6.00, 10, 10, 'C', 'M', '8901000000021', 'M0021');
+INSERT INTO store_issue (sic_slno, si_no, st_code, mh_code, sic_deststcode, sic_destmhcode, sid_date, sic_issuedby, sic_recvdby, sic_maninno, sin_amount, sic_mark, user_code) VALUES
+ ('0000000001', '000001', 'ST01', 'H01', 'ST03', 'H01', '2026-12-10', 'Anita Rao', 'Ravi', 'MI-17', 30.00, 'Y', 'U01');
+INSERT INTO store_issue_detail (sic_slno, sin_order, it_code, itc_doctype, itc_docno, itc_slno, itd_docdt, itc_batchno, itd_expdate, sin_qty, itn_prate, itn_mrp, itn_originalmrp, itn_pack, itn_strip, itc_purtype, itc_mrptype, su_code, tx_code, pdn_barcode) VALUES
+ ('0000000001', 1, 'IT002', 'GRN', 'G0001', '2', '2026-06-10', 'AMX2605', '2027-11-30', 5, 4.50, 6.00, 6.00, 10, 10, 'C', 'M', 'CAP', 'GST12', '8901000000021');
+SELECT setval('store_issue_seq', 1);
