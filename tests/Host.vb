@@ -122,6 +122,19 @@ Public Class TestDb
         End Using
     End Function
 
+    Public Shared Function Table(ByVal sql As String, ByVal ParamArray values() As Object) As DataTable
+        Using connection As New NpgsqlConnection(ConnectionString)
+            connection.Open()
+            Dim cmd As New NpgsqlCommand(sql, connection)
+            For i As Integer = 0 To values.Length - 1
+                cmd.Parameters.AddWithValue("p" & i, values(i))
+            Next
+            Dim result As New DataTable
+            result.Load(cmd.ExecuteReader())
+            Return result
+        End Using
+    End Function
+
     ''' <summary>The quantity of one batch (by its document) in a store; 0 when the store has none of it.</summary>
     Public Shared Function Stock(ByVal store As String, ByVal item As String, ByVal docNo As String, Optional ByVal docSlno As String = "1") As Decimal
         Return CDec(Value("SELECT coalesce(sum(itn_qty), 0) FROM stock WHERE st_code = @p0 AND it_code = @p1 AND itc_docno = @p2 AND itc_slno = @p3", store, item, docNo, docSlno))
