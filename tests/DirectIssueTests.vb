@@ -88,4 +88,86 @@ Public Class DirectIssueTests
         Assert.Equal("{""d"":0}", MonthCheck(page, "15/12/2026"))
         Assert.Equal("{""d"":2}", MonthCheck(page, "31/02/2026"))
     End Sub
+
+    <Fact>
+    Public Sub EditRowThenAddReplacesItAndClearEmptiesTheEntryRow()
+        Dim page = AddTwoRows("U01")
+        page.Post("RptDirectIssue$ctl02$ImageButton1", True)
+        Assert.Equal("AMX2605", page.Fields(Footer(page) & "hidFooterBatchCode"))
+        Assert.Equal("4", page.Fields(Footer(page) & "txtFooterQty"))
+        page.Fields(Footer(page) & "txtFooterQty") = "6"
+        page.Post(Footer(page) & "imgAdd", True)
+        Assert.Equal({"PCM2601", "AMX2605"}, Rows(page))
+        Assert.Equal("16.00", page.Text("lbltotissue"))
+        Enter(page, "IT003", "", "G0003", "1", "2")
+        page.Post(Footer(page) & "imgbtnclear", True)
+        Assert.Equal("", page.Fields(Footer(page) & "hidFooterItemCode"))
+        Assert.Equal("", page.Fields(Footer(page) & "txtFooterQty"))
+    End Sub
+
+    <Fact>
+    Public Sub RowChecksShowTheirMessages()
+        Dim page = PageClient.SignedIn("U01", "ST01")
+        page.Post(Footer(page) & "imgAdd", True)
+        Assert.Equal("Warning: Please select any item", page.Message())
+        Enter(page, "IT001", "", "G0001", "1", "5")
+        page.Post(Footer(page) & "imgAdd", True)
+        Assert.Equal("Warning: Please select batch", page.Message())
+        Enter(page, "IT001", "PCM2601", "G0001", "1", "")
+        page.Post(Footer(page) & "imgAdd", True)
+        Assert.Equal("Warning: Quantity cannot be Empty", page.Message())
+        Enter(page, "IT001", "PCM2601", "G0001", "1", "0")
+        page.Post(Footer(page) & "imgAdd", True)
+        Assert.Equal("Warning: Quantity cannot be Zero", page.Message())
+        Enter(page, "IT003", "", "G0003", "1", "2")
+        page.Post(Footer(page) & "imgAdd", True)
+        Assert.Equal({""}, Rows(page))
+        Enter(page, "IT003", "", "G0003", "1", "3")
+        page.Post(Footer(page) & "imgAdd", True)
+        Assert.Equal("Warning: Batch already added", page.Message())
+        Assert.Single(Rows(page))
+    End Sub
+
+    <Fact>
+    Public Sub SaveChecksTheHeaderAndTheRows()
+        Dim page = PageClient.SignedIn("U01", "ST03")
+        page.Post("btSavenew")
+        Assert.Equal("Warning: Please enter issued by name", page.Message())
+        page.Fields("txtIssuedBy") = "Chitra"
+        page.Post("btSavenew")
+        Assert.Equal("Warning: Please enter received by name", page.Message())
+        page.Fields("txtReceivedBy") = "Ravi"
+        page.Post("btSavenew")
+        Assert.Equal("Warning: Please select a store", page.Message())
+        Save(page, "ST03")
+        Assert.Equal("Warning: Please add any item", page.Message())
+    End Sub
+
+    <Fact>
+    Public Sub SaveThatLacksStockWritesNothing()
+        Dim page = PageClient.SignedIn("U01", "ST01")
+        Enter(page, "IT001", "PCM2601", "G0001", "1", "10")
+        page.Post(Footer(page) & "imgAdd", True)
+        Enter(page, "IT002", "AMX2605", "G0001", "2", "60")
+        page.Post(Footer(page) & "imgAdd", True)
+        Save(page, "ST03")
+        Assert.Equal("Warning: Stock not available for item IT002 batch AMX2605", page.Message())
+        Assert.Equal(100D, TestDb.Stock("ST01", "IT001", "G0001"))
+        Assert.Equal(10D, TestDb.Stock("ST03", "IT001", "G0001"))
+        Assert.Equal(1L, TestDb.Value("SELECT count(*) FROM store_issue"))
+    End Sub
+
+    <Fact>
+    Public Sub UnmarkedIssueLeavesTheReceivingStoreAlone()
+        ' Ward Store A needs the receiving store to acknowledge a direct issue.
+        Dim page = PageClient.SignedIn("U01", "ST02")
+        Enter(page, "IT001", "PCM2601", "G0001", "1", "5")
+        page.Post(Footer(page) & "imgAdd", True)
+        page.Fields("txtIssuedBy") = "Anita Rao"
+        Save(page, "ST03")
+        Assert.Equal("Info: Data Saved Successfully", page.Message())
+        Assert.Equal(25D, TestDb.Stock("ST02", "IT001", "G0001"))
+        Assert.Equal(10D, TestDb.Stock("ST03", "IT001", "G0001"))
+        Assert.Equal("N", TestDb.Value("SELECT sic_mark FROM store_issue WHERE st_code = 'ST02'"))
+    End Sub
 End Class
