@@ -42,7 +42,7 @@ CREATE TABLE item (
     itc_desc varchar(150) NOT NULL,
     su_code varchar(10) NOT NULL,                     -- unit
     tx_code varchar(10) NOT NULL DEFAULT '',
-    txn_salper numeric(6,2) NOT NULL DEFAULT 0,       -- sales tax percent
+    txn_salper numeric NOT NULL DEFAULT 0,       -- sales tax percent
     mcc_batchrqd char(1) NOT NULL DEFAULT 'Y',
     mcc_stockable char(1) NOT NULL DEFAULT 'Y',
     rkc_desc varchar(50) NOT NULL DEFAULT ''          -- rack
@@ -58,12 +58,12 @@ CREATE TABLE stock (
     itd_docdt date NOT NULL,
     itc_batchno varchar(30) NOT NULL,
     itd_expdate date,
-    itn_qty numeric(14,3) NOT NULL,
-    itn_prate numeric(14,4) NOT NULL,
-    itn_mrp numeric(14,4) NOT NULL,
-    itn_originalmrp numeric(14,4) NOT NULL DEFAULT 0,
-    itn_pack numeric(10,2) NOT NULL DEFAULT 1,
-    itn_strip numeric(10,2) NOT NULL DEFAULT 1,
+    itn_qty numeric NOT NULL,
+    itn_prate numeric NOT NULL,
+    itn_mrp numeric NOT NULL,
+    itn_originalmrp numeric NOT NULL DEFAULT 0,
+    itn_pack numeric NOT NULL DEFAULT 1,
+    itn_strip numeric NOT NULL DEFAULT 1,
     itc_purtype varchar(10) NOT NULL DEFAULT '',
     itc_mrptype varchar(10) NOT NULL DEFAULT '',
     pdn_barcode varchar(30) NOT NULL DEFAULT '',
@@ -86,9 +86,9 @@ CREATE TABLE store_req_detail (
     src_slno varchar(10) NOT NULL REFERENCES store_req,
     srn_order int NOT NULL,
     it_code varchar(20) NOT NULL REFERENCES item,
-    srn_qty numeric(14,3) NOT NULL,
-    srn_supqty numeric(14,3) NOT NULL DEFAULT 0,
-    srn_canqty numeric(14,3) NOT NULL DEFAULT 0,
+    srn_qty numeric NOT NULL,
+    srn_supqty numeric NOT NULL DEFAULT 0,
+    srn_canqty numeric NOT NULL DEFAULT 0,
     PRIMARY KEY (src_slno, srn_order)
 );
 
@@ -105,7 +105,7 @@ CREATE TABLE store_issue (
     sic_issuedby varchar(100) NOT NULL,
     sic_recvdby varchar(100) NOT NULL,
     sic_maninno varchar(30),
-    sin_amount numeric(14,2) NOT NULL DEFAULT 0,
+    sin_amount numeric NOT NULL DEFAULT 0,
     sic_mark char(1) NOT NULL,                        -- Y: already put into the receiving store
     sr_no varchar(10) REFERENCES store_req,           -- the requisition issued against
     sic_cancel char(1) NOT NULL DEFAULT 'N',
@@ -123,13 +123,13 @@ CREATE TABLE store_issue_detail (
     itd_docdt date,
     itc_batchno varchar(30) NOT NULL,
     itd_expdate date,
-    sin_qty numeric(14,3) NOT NULL,
-    sin_ackqty numeric(14,3) NOT NULL DEFAULT 0,      -- acknowledged by the receiving store
-    itn_prate numeric(14,4) NOT NULL,
-    itn_mrp numeric(14,4) NOT NULL,
-    itn_originalmrp numeric(14,4) NOT NULL DEFAULT 0,
-    itn_pack numeric(10,2) NOT NULL DEFAULT 1,
-    itn_strip numeric(10,2) NOT NULL DEFAULT 1,
+    sin_qty numeric NOT NULL,
+    sin_ackqty numeric NOT NULL DEFAULT 0,      -- acknowledged by the receiving store
+    itn_prate numeric NOT NULL,
+    itn_mrp numeric NOT NULL,
+    itn_originalmrp numeric NOT NULL DEFAULT 0,
+    itn_pack numeric NOT NULL DEFAULT 1,
+    itn_strip numeric NOT NULL DEFAULT 1,
     itc_purtype varchar(10) NOT NULL DEFAULT '',
     itc_mrptype varchar(10) NOT NULL DEFAULT '',
     su_code varchar(10),

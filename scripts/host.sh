@@ -83,7 +83,7 @@ CONF
     nginx -c "$STATE/nginx.conf" -p "$STATE"
     # The first request compiles nothing but loads the application; wait until it answers.
     for _ in $(seq 1 60); do
-        curl -s -o /dev/null "http://127.0.0.1:$WEB_PORT/Login.aspx" && return 0
+        curl -sf -o /dev/null "http://127.0.0.1:$WEB_PORT/Login.aspx" && return 0
         sleep 1
     done
     echo "the web server did not answer on port $WEB_PORT" >&2

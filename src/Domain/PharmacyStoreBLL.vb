@@ -48,7 +48,8 @@ Namespace Cylaza.Mediware.CAS.Domain
         Public Function GetRequestItemsBatchesInStoreToStore(ByVal reqSlno As String, ByVal storeCode As String, ByVal stockFlag As String, ByVal requestingStore As String) As DataTable
             Return Query("WITH l AS (SELECT d.src_slno, d.srn_order, d.it_code, d.srn_qty, d.srn_supqty, d.srn_qty - d.srn_supqty - d.srn_canqty AS balqty FROM store_req_detail d " &
                          "  WHERE d.src_slno = @p0 AND d.srn_qty - d.srn_supqty - d.srn_canqty > 0), " &
-                         "b AS (SELECT l.*, s.*, i.itc_desc, i.rkc_desc, " &
+                         "b AS (SELECT l.*, s.itc_doctype, s.itc_docno, s.itc_slno, s.itd_docdt, s.itc_batchno, s.itd_expdate, s.itn_qty, s.itn_prate, s.itn_mrp, s.itn_originalmrp, " &
+                         "  s.itn_pack, s.itn_strip, s.itc_purtype, s.itc_mrptype, s.pdn_barcode, s.itc_manubarcode, i.itc_desc, i.rkc_desc, " &
                          "  sum(s.itn_qty) OVER (PARTITION BY l.srn_order ORDER BY s.itd_expdate NULLS LAST, s.itc_docno, s.itc_slno) AS upto, " &
                          "  sum(s.itn_qty) OVER (PARTITION BY l.srn_order) AS itn_qoh, " &
                          "  (SELECT coalesce(sum(p.itn_qty), 0) FROM stock p WHERE p.st_code = @p2 AND p.it_code = l.it_code) AS pqoh " &
@@ -57,7 +58,7 @@ Namespace Cylaza.Mediware.CAS.Domain
                          "SELECT a.it_code, a.itc_desc, a.srn_qty, a.srn_supqty, a.balqty, a.itn_qoh, a.pqoh, a.src_slno, a.srn_order, " &
                          "  CASE WHEN p.psc_batchselection = 'Y' THEN least(a.balqty, a.itn_qoh) ELSE a.share END AS iss_qty, " &
                          "  a.itc_batchno, a.itd_expdate, a.itn_mrp, a.itn_prate, a.itn_qty, a.itn_pack, a.itn_strip, i.su_code, i.tx_code, " &
-                         "  a.itc_docno, a.itd_docdt, a.itc_doctype, a.itc_slno, a.itc_purtype, a.itc_mrptype, a.itn_originalmrp, a.pdn_barcode, a.itc_manubarcode, a.rkc_desc " &
+                         "  a.itc_docno, a.itd_docdt, a.itc_doctype, a.itc_slno, a.itc_purtype, a.itc_mrptype, a.itn_originalmrp, a.pdn_barcode, a.itc_manubarcode, a.rkc_desc, 'Y' AS batchadded " &
                          "FROM a JOIN item i ON i.it_code = a.it_code JOIN ps_store p ON p.st_code = @p1 " &
                          "WHERE p.psc_batchselection = 'Y' OR a.share > 0 ORDER BY a.srn_order, a.itd_expdate NULLS LAST, a.itc_docno, a.itc_slno", reqSlno, storeCode, requestingStore)
         End Function
