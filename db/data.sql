@@ -70,4 +70,4 @@ INSERT INTO store_issue (sic_slno, si_no, st_code, mh_code, sic_deststcode, sic_
  ('0000000001', '000001', 'ST01', 'H01', 'ST03', 'H01', '2026-12-10', 'Anita Rao', 'Ravi', 'MI-17', 30.00, 'Y', 'U01');
 INSERT INTO store_issue_detail (sic_slno, sin_order, it_code, itc_doctype, itc_docno, itc_slno, itd_docdt, itc_batchno, itd_expdate, sin_qty, itn_prate, itn_mrp, itn_originalmrp, itn_pack, itn_strip, itc_purtype, itc_mrptype, su_code, tx_code, pdn_barcode) VALUES
  ('0000000001', 1, 'IT002', 'GRN', 'G0001', '2', '2026-06-10', 'AMX2605', '2027-11-30', 5, 4.50, 6.00, 6.00, 10, 10, 'C', 'M', 'CAP', 'GST12', '8901000000021');
-SELECT setval('store_issue_seq', 1);
+ALTER SEQUENCE store_issue_seq RESTART WITH 2;
