@@ -328,6 +328,8 @@ Public Class PharmacyStore_StoreToStoreItemIssue
                     Return
                 Else
                     hidTranstype.Value = "R"
+                    RptItemDetails.Visible = True
+                    RptDirectIssue.Visible = False
                     Me.txtOutlet.Value = dtReq.Rows(0)("PSC_DESC").ToString()
                     Me.hidOutlet.Value = dtReq.Rows(0)("SRC_REQSTCODE").ToString()
                     Me.Div_Request_Date.InnerText = New GenFunction().GetDateString(dtReq.Rows(0)("SRD_DATE"), "dd/MM/yyyy")
