@@ -10,18 +10,22 @@ Public Class PageScriptTests
 
     <Fact>
     Public Sub PageScriptParsesForEachStoreSettingAndARequisition()
-        Dim pages As New Dictionary(Of String, PageClient) From {
-            {"ST01", PageClient.SignedIn("U01", "ST01")},
-            {"ST02 (selects batches)", PageClient.SignedIn("U01", "ST02")},
-            {"ST01 requisition 000001", PageClient.SignedIn("U01", "ST01", "?Req_No=000001")}}
-        For Each page In pages
-            Dim blocks = Regex.Matches(page.Value.Html, "<script\b(?![^>]*\bsrc=)[^>]*>(.*?)</script>", RegexOptions.IgnoreCase Or RegexOptions.Singleline)
+        ' each page with the BatchSelection that its store writes into the script
+        Dim pages As New Dictionary(Of String, Tuple(Of PageClient, String)) From {
+            {"ST01", Tuple.Create(PageClient.SignedIn("U01", "ST01"), "N")},
+            {"ST02 (selects batches)", Tuple.Create(PageClient.SignedIn("U01", "ST02"), "Y")},
+            {"ST01 requisition 000001", Tuple.Create(PageClient.SignedIn("U01", "ST01", "?Req_No=000001"), "N")}}
+        For Each entry In pages
+            Dim html As String = entry.Value.Item1.Html
+            Dim blocks = Regex.Matches(html, "<script\b(?![^>]*\bsrc=)[^>]*>(.*?)</script>", RegexOptions.IgnoreCase Or RegexOptions.Singleline)
             Dim script As String = String.Join(vbLf & ";" & vbLf, blocks.Cast(Of Match)().Select(Function(m) m.Groups(1).Value))
             For Each name In {"ShowError", "SetQuantity", "setPageHeight", "SetDropDown", "SetDialog", "SetQuantityEditMode", "CheckDecimalPlaces", "setRowIndicationForItem", "TriggerSave", "CheckQuantity"}
-                Assert.True(script.Contains("function " & name & "("), page.Key & ": no function " & name)
+                Assert.True(script.Contains("function " & name & "("), entry.Key & ": no function " & name)
             Next
-            Assert.True(page.Value.Html.Contains("id=""trEntryRow""") OrElse page.Value.Html.Contains("id=""tblItemDetails"""), page.Key & ": no item table")
-            Assert.Equal(page.Key & ": ", page.Key & ": " & NodeCheck(script))
+            ' a server value lands right inside its quotes: the chunks' padding stays out of the string
+            Assert.True(script.Contains("var BatchSelection = '" & entry.Value.Item2 & "';"), entry.Key & ": BatchSelection not written as '" & entry.Value.Item2 & "'")
+            Assert.True(html.Contains("id=""trEntryRow""") OrElse html.Contains("id=""tblItemDetails"""), entry.Key & ": no item table")
+            Assert.Equal(entry.Key & ": ", entry.Key & ": " & NodeCheck(script))
         Next
     End Sub
 
