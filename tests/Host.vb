@@ -112,14 +112,7 @@ Public Class TestDb
     End Sub
 
     Public Shared Function Value(ByVal sql As String, ByVal ParamArray values() As Object) As Object
-        Using connection As New NpgsqlConnection(ConnectionString)
-            connection.Open()
-            Dim cmd As New NpgsqlCommand(sql, connection)
-            For i As Integer = 0 To values.Length - 1
-                cmd.Parameters.AddWithValue("p" & i, values(i))
-            Next
-            Return cmd.ExecuteScalar()
-        End Using
+        Return Table(sql, values).Rows(0)(0)
     End Function
 
     Public Shared Function Table(ByVal sql As String, ByVal ParamArray values() As Object) As DataTable
