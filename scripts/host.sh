@@ -26,7 +26,7 @@ build() {
     cp -r web/. "$STATE/www/"
     cp src/bin/Release/*.dll "$STATE/www/bin/"
     sed -i "s|@PG_PORT@|$PG_PORT|; s|@STATE@|$STATE|" "$STATE/www/web.config"
-    [ ! -f package.json ] || scripts/assets.sh "$STATE/www"
+    scripts/assets.sh "$STATE/www"
 }
 
 start_db() {
@@ -61,12 +61,6 @@ http {
         root $STATE/www;
         location / {
             try_files \$uri @mono;
-        }
-        location ~ \.aspx {
-            fastcgi_pass 127.0.0.1:$FCGI_PORT;
-            include /etc/nginx/fastcgi_params;
-            fastcgi_param SCRIPT_FILENAME \$document_root\$fastcgi_script_name;
-            fastcgi_param PATH_INFO "";
         }
         location @mono {
             fastcgi_pass 127.0.0.1:$FCGI_PORT;
