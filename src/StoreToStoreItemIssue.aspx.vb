@@ -88,6 +88,7 @@ Public Class PharmacyStore_StoreToStoreItemIssue
     Public AmountOn As String
     Public BatchSelection As String
     Public AckRqd As String
+    Public AllowDelete As Boolean
     Private _PharmacyStoreBLL As New Cylaza.Mediware.CAS.Domain.PharmacyStoreBLL
 
     Protected Sub Page_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
@@ -179,6 +180,7 @@ Public Class PharmacyStore_StoreToStoreItemIssue
             If Not IsNothing(dtUserMenu) Then
                 If dtUserMenu.Rows.Count > 0 Then
                     Dim entryCancelCount As Integer = dtUserMenu.Select("[CMENU_UNIQUEID]='ALLOW_DELETE_DIRECTSTOREISSUE'").Count()
+                    Me.AllowDelete = entryCancelCount > 0
                     If (entryCancelCount = 0) Then
                         Me.btnEntryCancel.Attributes.Add("disabled", "disabled")
                     End If
@@ -187,6 +189,7 @@ Public Class PharmacyStore_StoreToStoreItemIssue
                         Me.btnPrint.Attributes.Add("disabled", "disabled")
                     End If
                 Else
+                    Me.btnEntryCancel.Attributes.Add("disabled", "disabled")
                     Me.btnPrint.Attributes.Add("disabled", "disabled")
                 End If
 
@@ -362,7 +365,7 @@ Public Class PharmacyStore_StoreToStoreItemIssue
                             Me.RptItemDetails.DataBind()
                         End If
                         'Load the total amount and total issue qty 
-                        Dim tissueqty As Integer = 0
+                        Dim tissueqty As Double = 0
                         Dim tamt As Double = 0
 
                         For itemi As Integer = 0 To RptItemDetails.Items.Count - 1
@@ -862,7 +865,7 @@ Public Class PharmacyStore_StoreToStoreItemIssue
                         End If
                         .OUC_STOCK = "Y"
                         .ST_CODE = Session("StoreCounter").ToString()
-                        .SIN_AMOUNT = Val(lblamount.InnerText)
+                        .SIN_AMOUNT = CDbl(lblamount.InnerText)
                         .OU_CODE = ""
                         .SIC_DESTSTCODE = hidOutlet.Value.Trim
                         If CBool(ViewState("CentralHospital")) = True Then
@@ -964,7 +967,7 @@ Public Class PharmacyStore_StoreToStoreItemIssue
                             If CBool(ViewState("CentralHospital")) = True Then
                                 .SIC_DESTMHCODE = ddlHospital.SelectedValue
                             Else
-                                .SIC_DESTMHCODE = System.DBNull.Value.ToString()
+                                .SIC_DESTMHCODE = Session("HoCode")
                             End If
                             For Iter As Integer = 0 To RptItemDetails.Items.Count - 1 Step 1
                                 If CDbl(CType(Me.RptItemDetails.Items.Item(Iter).FindControl("txtIssueQty"), HtmlInputText).Value) <= 0 Then
@@ -1023,7 +1026,7 @@ Public Class PharmacyStore_StoreToStoreItemIssue
                             End If
                         End If
                     End If
-                Else
+                ElseIf Me.AllowDelete Then
                     objmsg = New PharmacyStoreBLL().CancelIssuetoStore(hidSicSlno.Value, Session("StoreCounter"), hidsrslno.Value, "")
                     If TypeOf (objmsg) Is Boolean Then
                         If CBool(objmsg) = True Then
@@ -1218,7 +1221,7 @@ Public Class PharmacyStore_StoreToStoreItemIssue
                                 diff = diff + issueVal
                                 drcopy("ISS_QTY") = issueVal
                             Else
-                                drcopy("ISS_QTY") = CType(RptBatchData.Items(Iter2).FindControl("hidBatchQty"), HtmlInputHidden).Value
+                                drcopy("ISS_QTY") = 0
                                 issueVal = hidCurValue.Value - CType(RptBatchData.Items(Iter2).FindControl("hidBatchQty"), HtmlInputHidden).Value
                             End If
                             drcopy("ITC_DESC") = CType(Me.RptItemDetails.Items.Item(Iter).FindControl("hiditcDesc"), HtmlInputHidden).Value.Trim
@@ -1314,7 +1317,7 @@ Public Class PharmacyStore_StoreToStoreItemIssue
 
             Me.RptItemDetails.DataSource = BatchCopyTable
             Me.RptItemDetails.DataBind()
-            Dim tissueQty2 As Integer = 0
+            Dim tissueQty2 As Double = 0
             Dim amt2 As Double = 0
             Dim rate2 As Double = 0
             Dim in1 = RptItemDetails.DataSource
@@ -1341,6 +1344,7 @@ Public Class PharmacyStore_StoreToStoreItemIssue
     End Sub
     Protected Sub btDelete_ServerClick(sender As Object, e As EventArgs) Handles btDelete.ServerClick
         _genFun.RunScript(Me, "SetQuantity('Y');", True)
+        If Not Me.AllowDelete Then Return
         Dim objmsg As New Object
         If Len(Trim(hdnremark.Value)) > 0 Then
             objmsg = New PharmacyStoreBLL().CancelIssuetoStore(hidSicSlno.Value, Session("StoreCounter"), hidsrslno.Value, hdnremark.Value.Replace("'", "''"))
@@ -1405,7 +1409,7 @@ Public Class PharmacyStore_StoreToStoreItemIssue
 
     End Sub
 
-    <WebMethod()>
+    <WebMethod(EnableSession:=True)>
     Public Shared Function CheckMonthlyProcessexists(ByVal paramData As String) As Integer
         Dim thisPage As New PharmacyStore_StoreToStoreItemIssue
         Dim gf As New GenFunction
@@ -1417,7 +1421,7 @@ Public Class PharmacyStore_StoreToStoreItemIssue
                 Throw New Exception("Invalid date")
             End If
 
-            Dim result As Integer = New Cylaza.Mediware.CAS.Domain.PharmacyStoreBLL().CheckMonthlyProcessExists(thisPage.Session("StoreCounter"), dtDocDate, "S")
+            Dim result As Integer = New Cylaza.Mediware.CAS.Domain.PharmacyStoreBLL().CheckMonthlyProcessExists(HttpContext.Current.Session("StoreCounter"), dtDocDate, "S")
             Return result
         Catch ex As Exception
             gf.AddToLogFile("Method : " & System.Reflection.MethodBase.GetCurrentMethod().Name & " , Exception: " & ex.Message & " Exception Path : " & HttpContext.Current.Request.RawUrl, ex, "", "")

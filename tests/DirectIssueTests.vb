@@ -75,6 +75,15 @@ Public Class DirectIssueTests
         Assert.Equal("0000000002", page.Fields("hidSicSlno"))
     End Sub
 
+    <Fact>
+    Public Sub SavedAmountKeepsItsThousands()
+        Dim page = PageClient.SignedIn("U01", "ST01")
+        Enter(page, "IT003", "CTN0715", "G0003", "1", "20")
+        page.Post(Footer(page) & "imgAdd", True)
+        Save(page, "ST03")
+        Assert.Equal(1400D, TestDb.Value("SELECT sin_amount FROM store_issue WHERE sic_slno = '0000000002'"))
+    End Sub
+
     Public Shared Function MonthCheck(ByVal page As PageClient, ByVal day As String) As String
         Dim request As New HttpRequestMessage(HttpMethod.Post, PageClient.ScreenPath & "/CheckMonthlyProcessexists") With {
             .Content = New StringContent("{""paramData"":""" & day & """}", Text.Encoding.UTF8, "application/json")}

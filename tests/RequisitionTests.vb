@@ -49,6 +49,18 @@ Public Class RequisitionTests
     End Sub
 
     <Fact>
+    Public Sub ABatchTickedPastTheQuantityGetsNone()
+        Dim page = PageClient.SignedIn("U01", "ST02", "?Req_No=000001")
+        page.Fields("hidSelItCode") = "IT001"
+        page.Fields("hidCurValue") = "20"
+        page.Post("btnSetBatch")
+        Dim boxes As String() = Regex.Matches(page.Html, "name=""(RptBatchData\$ctl\d+\$chkSelBatch)""").Cast(Of Match)().Select(Function(m) m.Groups(1).Value).ToArray()
+        page.Fields(boxes(1)) = "on"
+        page.Post("btnDrawTable")
+        Assert.Equal({"IT001:PCM2601:20", "IT001:PCM2609:0", "IT002::5"}, Rows(page))
+    End Sub
+
+    <Fact>
     Public Sub SaveMovesStockAndSuppliesTheRequisition()
         Dim page = Search("ST01", "000001")
         page.Fields("txtReceivedBy") = "Ravi"

@@ -54,6 +54,16 @@ Public Class SavedIssueTests
     End Sub
 
     <Fact>
+    Public Sub CancelNeedsTheDeleteRight()
+        ' Bala Kumar lacks the right: his cancel and Save posts leave the issue as it was.
+        Dim page = PageClient.SignedIn("U02", "ST01", "?SlNo=0000000001")
+        Cancel(page, "Wrong store")
+        page.Post("btSavenew")
+        Assert.Equal("N", TestDb.Value("SELECT sic_cancel FROM store_issue WHERE sic_slno = '0000000001'"))
+        Assert.Equal(50D, TestDb.Stock("ST01", "IT002", "G0001", "2"))
+    End Sub
+
+    <Fact>
     Public Sub CancellingAnUnmarkedIssueLeavesTheReceivingStoreAlone()
         Dim page = PageClient.SignedIn("U01", "ST02")
         DirectIssueTests.Enter(page, "IT001", "PCM2601", "G0001", "1", "5")
