@@ -1411,7 +1411,6 @@ Public Class PharmacyStore_StoreToStoreItemIssue
 
     <WebMethod(EnableSession:=True)>
     Public Shared Function CheckMonthlyProcessexists(ByVal paramData As String) As Integer
-        Dim thisPage As New PharmacyStore_StoreToStoreItemIssue
         Dim gf As New GenFunction
         Try
 
