@@ -100,8 +100,6 @@ Public Class PharmacyStore_StoreToStoreItemIssue
                 btnPrint.Visible = False
             End If
 
-            Dim objCriteria As Criteria
-            objCriteria = New Criteria
 
             Dim dt_iss As DataTable
             dt_iss = _PharmacyStoreBLL.GetInventorySettingsForHospital()
@@ -112,7 +110,6 @@ Public Class PharmacyStore_StoreToStoreItemIssue
             Me.AmountOn = _PharmacyStoreBLL.GetStoreParams(Session("StoreCounter")).Rows(0).Item("PSC_SIAMT")
             Me.BatchSelection = _PharmacyStoreBLL.GetStoreParams(Session("StoreCounter")).Rows(0).Item("PSC_BATCHSELECTION")
             Me.hdnAmountType.Value = AmountOn
-            Dim st_code = Session("StoreCounter")
             'AckRgd = Y, do not mark issue, and user has to acknowledge to mark do not mark that field as Y for not acknowldegeed
             'AckRqd = N,mark issue as Y by default since ack is not reqd
             Me.AckRqd = _PharmacyStoreBLL.GetStoreParams(Session("StoreCounter")).Rows(0)("PSC_DIRECTISS_ACKMNT")
@@ -129,11 +126,11 @@ Public Class PharmacyStore_StoreToStoreItemIssue
                 Me.lblQtyinBox.InnerText = hidQtyinBox.Value
                 _genFun.RunScript(Me, "SetDropDown();", True)
             Else
-                Dim theSalesDto As HospitalSettingsDto = New SettingsBLL().GetHospitalSettings()
+                Dim hospitalSettings As HospitalSettingsDto = New SettingsBLL().GetHospitalSettings()
                 If Not IsNothing(dt_iss) Then
 
-                    ViewState("CentralHospital") = theSalesDto.CentralStore
-                    If theSalesDto.CentralStore = True Then
+                    ViewState("CentralHospital") = hospitalSettings.CentralStore
+                    If hospitalSettings.CentralStore = True Then
                         hospname.Visible = True
                         divHospital.Visible = True
                         If Not Page.IsPostBack Then
@@ -349,8 +346,7 @@ Public Class PharmacyStore_StoreToStoreItemIssue
 
                     Dim OUC_STOCK As String = ""
 
-                    Dim btbhlbtCat As String = BatchSelection
-                    If btbhlbtCat = "N" Then
+                    If BatchSelection = "N" Then
                         Dim dtItemTotRQty As DataTable = New PharmacyStoreBLL().GetRequestItemsBatchesInStoreToStore(hidSrcslno.Value, Session("StoreCounter").ToString().Trim(), OUC_STOCK, Me.hidOutlet.Value)
 
                         If (tc > 0 And dtItemTotRQty.Rows.Count > 0) Then
@@ -382,7 +378,7 @@ Public Class PharmacyStore_StoreToStoreItemIssue
                         Me.lbltotissue.InnerText = FormatNumber((tissueqty), QtyDecimal, , , TriState.False)
                         Me.lblamount.InnerText = FormatNumber((tamt), QtyDecimal, , , TriState.False)
 
-                    ElseIf btbhlbtCat = "Y" Then
+                    ElseIf BatchSelection = "Y" Then
 
 
                         Dim dtItemTotRQty As DataTable = New PharmacyStoreBLL().GetRequestItemsBatchesInStoreToStore(hidSrcslno.Value, Session("StoreCounter").ToString().Trim(), OUC_STOCK, Me.hidOutlet.Value)
@@ -617,7 +613,6 @@ Public Class PharmacyStore_StoreToStoreItemIssue
                             Return
                         End If
                     End If
-                    Dim qy As String = CType(footerControl.FindControl("txtFooterQty"), HtmlInputText).Value
                     dr("IT_CODE") = CType(footerControl.FindControl("hidFooterItemCode"), HtmlInputHidden).Value
                     dr("ITC_DESC") = CType(footerControl.FindControl("txtFooterItemDesc"), HtmlInputText).Value
                     dr("ITC_BATCH") = CType(footerControl.FindControl("hidFooterBatchCode"), HtmlInputHidden).Value
@@ -652,8 +647,6 @@ Public Class PharmacyStore_StoreToStoreItemIssue
                     RptDirectIssue.DataBind()
 
                     Dim amtf As Double = 0
-                    Dim amtb As Double = 0 'the detailed footer amt
-                    Dim tamt As Double = 0
                     Dim tissueQty As Double = 0
                     For Each dBatchrow As DataRow In dt.Select("[REMOVED]<>1")
                         If AmountOn = "P" Then
@@ -664,9 +657,8 @@ Public Class PharmacyStore_StoreToStoreItemIssue
                         tissueQty += CDbl(dBatchrow.Item("ITN_QTY"))
                     Next
 
-                    tamt = amtf + amtb
-                    lblamount.InnerText = FormatNumber(CDbl(amtf), QtyDecimal, , , TriState.True)
-                    lbltotissue.InnerText = FormatNumber(CDbl(tissueQty), QtyDecimal, , , TriState.True)
+                    lblamount.InnerText = FormatNumber(amtf, QtyDecimal, , , TriState.True)
+                    lbltotissue.InnerText = FormatNumber(tissueQty, QtyDecimal, , , TriState.True)
                     Dim tcontrol As Control
                     tcontrol = RptDirectIssue.Controls(RptDirectIssue.Controls.Count - 1).Controls(0)
                     'footer focus
@@ -722,7 +714,7 @@ Public Class PharmacyStore_StoreToStoreItemIssue
                                 CType(footerControl.FindControl("hidfootsalper"), HtmlInputHidden).Value = CType(RptDirectIssue.Items.Item(i).FindControl("hidTxnsalper"), HtmlInputHidden).Value
                                 footerControl = Nothing
 
-                                Dim imgBtn As String = CType(.Items.Item(i).FindControl("ImageButton1"), System.Web.UI.WebControls.Image).ClientID
+                                Dim imgBtn As String = .Items.Item(i).FindControl("ImageButton1").ClientID
                                 _genFun.RunScript(Me, "SetQuantityEditMode($('#" & imgBtn & "'));", True)
                             End If
                         Next
@@ -773,8 +765,6 @@ Public Class PharmacyStore_StoreToStoreItemIssue
                         RptDirectIssue.DataSource = dt
                         RptDirectIssue.DataBind()
                         Dim amtf1 As Double = 0
-                        Dim amtb1 As Double = 0 'the detailed footer amt
-                        Dim tamt1 As Double = 0
                         Dim tissueQty1 As Double = 0
                         For Each dBatchrow1 As DataRow In dt.Select("[REMOVED]<>1")
                             If AmountOn = "P" Then
@@ -785,9 +775,8 @@ Public Class PharmacyStore_StoreToStoreItemIssue
                             tissueQty1 += CDbl(dBatchrow1.Item("ITN_QTY"))
                         Next
 
-                        tamt1 = amtf1 + amtb1
-                        lblamount.InnerText = FormatNumber(CDbl(amtf1), QtyDecimal, , , TriState.True)
-                        lbltotissue.InnerText = FormatNumber(CDbl(tissueQty1), QtyDecimal, , , TriState.True)
+                        lblamount.InnerText = FormatNumber(amtf1, QtyDecimal, , , TriState.True)
+                        lbltotissue.InnerText = FormatNumber(tissueQty1, QtyDecimal, , , TriState.True)
                     End With
                     _genFun.RunScript(Me, "SetQuantity('Y');", True)
                 Case "ClearTxt"
@@ -912,20 +901,20 @@ Public Class PharmacyStore_StoreToStoreItemIssue
                         .SIC_DETL = dtoDetList
                     End With
 
-                    Dim objbll As New Object
+                    Dim objmsg As New Object
 
                     Dim cancissQty As Integer = 0
                     If hidSicSlno.Value.Trim.Length = 0 Then
-                        objbll = New PharmacyStoreBLL().SaveDirectIssuetoStore(dto)
-                        If TypeOf (objbll) Is Boolean Then
-                        ElseIf TypeOf (objbll) Is String Then
-                            If objbll.ToString().Trim().Length = 10 Then
-                                hidSicSlno.Value = objbll.ToString.Trim
+                        objmsg = New PharmacyStoreBLL().SaveDirectIssuetoStore(dto)
+                        If TypeOf (objmsg) Is Boolean Then
+                        ElseIf TypeOf (objmsg) Is String Then
+                            If objmsg.ToString().Trim().Length = 10 Then
+                                hidSicSlno.Value = objmsg.ToString.Trim
                                 _genFun.RunScript(Me, "ShowError('Info','Data Saved Successfully');", False)
                                 _genFun.RunScript(Me, "setPageHeight();SetQuantity('Y');", True)
-                                Me.LoadRepeater(objbll.Trim)
+                                Me.LoadRepeater(objmsg.Trim)
                             Else
-                                _genFun.RunScript(Me, "ShowError('Warning','" & HttpUtility.JavaScriptStringEncode(objbll.ToString()) & "');", False)
+                                _genFun.RunScript(Me, "ShowError('Warning','" & HttpUtility.JavaScriptStringEncode(objmsg.ToString()) & "');", False)
                                 _genFun.RunScript(Me, "setPageHeight();SetQuantity('Y');", True)
                             End If
                         Else
@@ -1015,7 +1004,7 @@ Public Class PharmacyStore_StoreToStoreItemIssue
 
                         objmsg = New PharmacyStoreBLL().SavIssuetoStore(dto)
                         If TypeOf (objmsg) Is String Then
-                            If objmsg.ToString.Trim.Trim.Length = 10 Then
+                            If objmsg.ToString.Trim.Length = 10 Then
                                 Me.hidSicSlno.Value = objmsg.ToString.Trim
                                 _genFun.RunScript(Me, "ShowError('Info','Data Saved Successfully');", False)
                                 _genFun.RunScript(Me, "setPageHeight();SetQuantity('Y');", True)
@@ -1093,9 +1082,9 @@ Public Class PharmacyStore_StoreToStoreItemIssue
     Protected Sub btnSetBatch_ServerClick(sender As Object, e As EventArgs) Handles btnSetBatch.ServerClick
         Try
             Dim batchtable As DataTable = ViewState("Batchtable")
-            Dim str As String
+            Dim batchQty As String
             Dim selItemCode As String = hidSelItCode.Value
-            Dim val As String = hidCurValue.Value
+            Dim pendingQty As String = hidCurValue.Value
             Dim oldVal = hidCurValue.Value
             Dim balBatchQty As Integer = 0
             Dim curbalInt As Integer = 0
@@ -1104,19 +1093,19 @@ Public Class PharmacyStore_StoreToStoreItemIssue
                 RptBatchData.DataSource = batchRows.CopyToDataTable
                 RptBatchData.DataBind()
                 For iter As Integer = 0 To RptBatchData.Items.Count - 1 Step 1
-                    str = CType(RptBatchData.Items(iter).FindControl("hidBatchQty"), HtmlInputHidden).Value
-                    balBatchQty = val - CDbl(str)
+                    batchQty = CType(RptBatchData.Items(iter).FindControl("hidBatchQty"), HtmlInputHidden).Value
+                    balBatchQty = pendingQty - CDbl(batchQty)
                     If (oldVal - curbalInt) <= 0 Then
                         Exit For
                     End If
                     If balBatchQty > 0 Then
                         CType(RptBatchData.Items(iter).FindControl("chkSelBatch"), HtmlInputCheckBox).Checked = True
-                        val = CStr(balBatchQty)
+                        pendingQty = CStr(balBatchQty)
                     Else
-                        val = CStr(balBatchQty)
+                        pendingQty = CStr(balBatchQty)
                         CType(RptBatchData.Items(iter).FindControl("chkSelBatch"), HtmlInputCheckBox).Checked = True
                     End If
-                    curbalInt = curbalInt + CDbl(str)
+                    curbalInt = curbalInt + CDbl(batchQty)
                 Next
                 _genFun.RunScript(Me, "SetDialog();", True)
                 _genFun.RunScript(Me, "setPageHeight();SetQuantity('Y');", True)
@@ -1130,7 +1119,7 @@ Public Class PharmacyStore_StoreToStoreItemIssue
     'Reset Batch Repeater while clicking on Batch input (And Get Batches)
     Protected Sub btnDrawTable_ServerClick(sender As Object, e As EventArgs) Handles btnDrawTable.ServerClick
         Try
-            Dim mydtslno As DateTime
+            Dim docDate As DateTime
 
             Dim BatchCopyTable = New DataTable
 
@@ -1174,7 +1163,7 @@ Public Class PharmacyStore_StoreToStoreItemIssue
             Dim issueVal As Integer = 0
             Dim diff As Integer = 0
             Dim drcopy As DataRow
-            Dim myday As DateTime = Nothing
+            Dim expDate As DateTime = Nothing
 
             'BatchShowing
             For Iter = 0 To Me.RptItemDetails.Items.Count - 1
@@ -1184,17 +1173,17 @@ Public Class PharmacyStore_StoreToStoreItemIssue
                     For Iter2 = 0 To RptBatchData.Items.Count - 1
                         If CType(RptBatchData.Items(Iter2).FindControl("chkSelBatch"), HtmlInputCheckBox).Checked = True Then
                             drcopy = BatchCopyTable.NewRow
-                            _genFun.ConvertToDate(CType(RptBatchData.Items(Iter2).FindControl("hidExpDate"), HtmlInputHidden).Value, myday, "dd/MM/yyyy")
-                            _genFun.ConvertToDate(CType(RptBatchData.Items(Iter2).FindControl("hidDocDate"), HtmlInputHidden).Value, mydtslno, "dd/MM/yyyy")
+                            _genFun.ConvertToDate(CType(RptBatchData.Items(Iter2).FindControl("hidExpDate"), HtmlInputHidden).Value, expDate, "dd/MM/yyyy")
+                            _genFun.ConvertToDate(CType(RptBatchData.Items(Iter2).FindControl("hidDocDate"), HtmlInputHidden).Value, docDate, "dd/MM/yyyy")
                             issueVal = hidCurValue.Value - diff
-                            drcopy("ITD_EXPDATE") = myday
+                            drcopy("ITD_EXPDATE") = expDate
                             drcopy("ITC_BATCHNO") = CType(RptBatchData.Items(Iter2).FindControl("hidBatchNo"), HtmlInputHidden).Value
                             drcopy("ITN_MRP") = CType(RptBatchData.Items(Iter2).FindControl("hidMrpRate"), HtmlInputHidden).Value
                             drcopy("ITN_STRIP") = CType(RptBatchData.Items(Iter2).FindControl("hidStripQty"), HtmlInputHidden).Value
                             drcopy("ITN_QTY") = CType(RptBatchData.Items(Iter2).FindControl("hidBatchQty"), HtmlInputHidden).Value
                             drcopy("SU_CODE") = CType(RptBatchData.Items(Iter2).FindControl("hidSuCode"), HtmlInputHidden).Value
                             drcopy("ITC_DOCNO") = CType(RptBatchData.Items(Iter2).FindControl("hidDocNo"), HtmlInputHidden).Value
-                            drcopy("ITD_DOCDT") = mydtslno
+                            drcopy("ITD_DOCDT") = docDate
                             drcopy("ITC_DOCTYPE") = CType(RptBatchData.Items(Iter2).FindControl("hidDocType"), HtmlInputHidden).Value
                             drcopy("ITC_SLNO") = CType(RptBatchData.Items(Iter2).FindControl("hidItcSlno"), HtmlInputHidden).Value
                             drcopy("ITN_PRATE") = CType(RptBatchData.Items(Iter2).FindControl("hidPurRate"), HtmlInputHidden).Value
@@ -1240,8 +1229,8 @@ Public Class PharmacyStore_StoreToStoreItemIssue
                     drcopy = BatchCopyTable.NewRow
 
                     If CType(Me.RptItemDetails.Items.Item(Iter).FindControl("hidExpDate"), HtmlInputHidden).Value.Trim.Length <> 0 Then
-                        _genFun.ConvertToDate(CType(Me.RptItemDetails.Items.Item(Iter).FindControl("hidExpDate"), HtmlInputHidden).Value, myday, "dd/MM/yyyy")
-                        drcopy("ITD_EXPDATE") = myday
+                        _genFun.ConvertToDate(CType(Me.RptItemDetails.Items.Item(Iter).FindControl("hidExpDate"), HtmlInputHidden).Value, expDate, "dd/MM/yyyy")
+                        drcopy("ITD_EXPDATE") = expDate
                     Else
                         drcopy("ITD_EXPDATE") = DBNull.Value
                     End If
@@ -1272,8 +1261,8 @@ Public Class PharmacyStore_StoreToStoreItemIssue
 
 
                     If CType(Me.RptItemDetails.Items.Item(Iter).FindControl("hidDocDate"), HtmlInputHidden).Value.Trim.Length <> 0 Then
-                        _genFun.ConvertToDate(CType(Me.RptItemDetails.Items.Item(Iter).FindControl("hidDocDate"), HtmlInputHidden).Value, mydtslno, "dd/MM/yyyy")
-                        drcopy("ITD_DOCDT") = mydtslno
+                        _genFun.ConvertToDate(CType(Me.RptItemDetails.Items.Item(Iter).FindControl("hidDocDate"), HtmlInputHidden).Value, docDate, "dd/MM/yyyy")
+                        drcopy("ITD_DOCDT") = docDate
                     Else
                         drcopy("ITD_DOCDT") = DBNull.Value
                     End If
@@ -1320,7 +1309,6 @@ Public Class PharmacyStore_StoreToStoreItemIssue
             Dim tissueQty2 As Double = 0
             Dim amt2 As Double = 0
             Dim rate2 As Double = 0
-            Dim in1 = RptItemDetails.DataSource
             For itemi As Integer = 0 To RptItemDetails.Items.Count - 1
                 With RptItemDetails
                     tissueQty2 = tissueQty2 + Val(CType(.Items.Item(itemi).FindControl("txtIssueQty"), HtmlInputText).Value)
@@ -1368,9 +1356,9 @@ Public Class PharmacyStore_StoreToStoreItemIssue
 
     Protected Sub btNew_Click(sender As Object, e As EventArgs) Handles btNew.ServerClick
 
-        Me.PageRest()
+        Me.PageReset()
     End Sub
-    Public Sub PageRest()
+    Public Sub PageReset()
         Me.txtReqNo.Value = ""
         Me.txtIssuedBy.Disabled = False
         Me.txtIssuedBy.Value = Session("UserName")
