@@ -1,7 +1,7 @@
 Imports System.Net.Http
 Imports System.Text.RegularExpressions
 
-''' <summary>Jobs 4, 5 and 13: a direct issue's rows, its save, and the month-closed check.</summary>
+''' <summary>A direct issue's rows, its save, and the month-closed check.</summary>
 Public Class DirectIssueTests
     Public Sub New()
         TestDb.Reset()

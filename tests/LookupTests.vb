@@ -2,7 +2,7 @@ Imports System.Net
 Imports System.Net.Http
 Imports System.Web.Script.Serialization
 
-''' <summary>Jobs 2 and 3: the stores and items the screen's script looks up in PharmacyStoreAjaxRequest.aspx.</summary>
+''' <summary>The stores and items the screen's script looks up in PharmacyStoreAjaxRequest.aspx.</summary>
 Public Class LookupTests
     Private Const LookupPath As String = "/PharmacyStore/PharmacyStoreAjaxRequest.aspx?"
 

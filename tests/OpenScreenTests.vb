@@ -1,6 +1,6 @@
 Imports System.Net.Http
 
-''' <summary>Job 1: the screen opens signed in, with the settings of the user's store and hospital.</summary>
+''' <summary>The screen opens signed in, with the settings of the user's store and hospital.</summary>
 Public Class OpenScreenTests
 
     <Fact>

@@ -1,6 +1,6 @@
 Imports System.Text.RegularExpressions
 
-''' <summary>Jobs 6, 7 and 8: find a requisition, choose its batches, save the issue against it.</summary>
+''' <summary>Find a requisition, choose its batches, save the issue against it.</summary>
 Public Class RequisitionTests
     Public Sub New()
         TestDb.Reset()

@@ -1,4 +1,4 @@
-''' <summary>Jobs 9, 10 and 11: view a saved issue, cancel it, start a new one.</summary>
+''' <summary>View a saved issue, cancel it, start a new one.</summary>
 Public Class SavedIssueTests
     Public Sub New()
         TestDb.Reset()
