@@ -1002,7 +1002,7 @@ Public Class PharmacyStore_StoreToStoreItemIssue
                             .SIC_DETL = dtoDetList
                         End With
 
-                        objmsg = New PharmacyStoreBLL().SavIssuetoStore(dto)
+                        objmsg = New PharmacyStoreBLL().SaveIssuetoStore(dto)
                         If TypeOf (objmsg) Is String Then
                             If objmsg.ToString.Trim.Length = 10 Then
                                 Me.hidSicSlno.Value = objmsg.ToString.Trim

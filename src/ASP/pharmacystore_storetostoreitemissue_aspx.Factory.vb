@@ -10,8 +10,7 @@ Public Partial Class pharmacystore_storetostoreitemissue_aspx
     Public Overrides Function GetTypeHashCode() As Integer
         ' View state is validated against this fixed hash, so changing it rejects posts from
         ' already-rendered pages.
-        Dim hashCode As Integer = 1288095766
-        Return hashCode
+        Return 1288095766
     End Function
 
     <System.Diagnostics.DebuggerNonUserCode()>
@@ -34,8 +33,7 @@ Friend Class FastObjectFactory_app_web_storetostoreitemissue_aspx_90240c59
 
     Public Shared Function Create_ASP_pharmacystore_storetostoreitemissue_aspx() As Object
         ' Each request gets a new page instance.
-        Dim page As Object = New ASP.pharmacystore_storetostoreitemissue_aspx()
-        Return page
+        Return New ASP.pharmacystore_storetostoreitemissue_aspx()
     End Function
 
 End Class

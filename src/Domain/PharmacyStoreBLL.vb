@@ -85,7 +85,7 @@ Namespace Cylaza.Mediware.CAS.Domain
         End Function
 
         ''' <summary>Saves an issue against the requisition dto.SR_NO: its serial, or the message that stopped it.</summary>
-        Public Function SavIssuetoStore(ByVal dto As StoreIssueMasterDto) As Object
+        Public Function SaveIssuetoStore(ByVal dto As StoreIssueMasterDto) As Object
             Return SaveIssue(dto, dto.SR_NO)
         End Function
 
